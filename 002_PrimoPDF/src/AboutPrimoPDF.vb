@@ -44,7 +44,7 @@ Public Class AboutPrimoPDF
         u.CheckNow = True
         u.DispAdminPrompt = settings.UpdateSet.DispAdminUpdate
         u.AllowAdmin = settings.UpdateSet.AllowAdminUpdates
-        Dim status As Boolean = CheckUpdates(u, apu)
+        Dim status As Boolean = PrimoPDF.CheckUpdates(u, apu)
         If status = True Then
             Dim prompt As New PromptUpdate(apu)
             prompt.ShowDialog()

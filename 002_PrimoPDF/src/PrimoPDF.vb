@@ -523,6 +523,8 @@ Partial Public Class PrimoPDF
         ' Set up thread args
         Dim upinfo As New StartUpdateInfo("PrimoPDF", Convert.ToInt32(My.Resources.Resources.PIDString), Me.ProductVersion)
         upinfo.uType = PDFSet.UpdateSet.UpdateFrequency
+        upinfo.DispAdminPrompt = PDFSet.UpdateSet.DispAdminUpdate
+        upinfo.AllowAdmin = PDFSet.UpdateSet.AllowAdminUpdates
 
         RunAsyncUpdateSettings(upinfo)
 
@@ -884,11 +886,11 @@ Partial Public Class PrimoPDF
         Try
             Select Case PDFSet.AppSet.OpenPDF
 
-                Case PrimoSet.OpenPDFType.OpenCustom
+                Case PrimoSet.OpenPDFType.CustomProgram
 
                     RunAppWithArg(PDFSet.AppSet.PostCustomPath)
 
-                Case PrimoSet.OpenPDFType.OpenDef
+                Case PrimoSet.OpenPDFType.DefPDFViewer
 
                     Dim defApp As String = GetAssociatedProgram(IO.Path.GetExtension(PDFSet.AppSet.OutputFileName))
 
@@ -971,7 +973,10 @@ Partial Public Class PrimoPDF
     Public Shared Function ConvertPS(ByVal psFilePath As String, ByRef pSet As PrimoSet.PrimoSet) As Integer
         Try
 
-            Return pSet.ConvertPS()
+            AddPDFMarks(psFilePath, pSet)
+            Dim ret As Integer = RunGS(psFilePath, pSet)
+            If ret <> 0 Then pSet.LastError = PrimoSet.GSAPI.LastError
+            Return ret
 
         Catch ex As Exception
             ReportError(ex)

@@ -414,4 +414,7 @@ Namespace APUpdateRef
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")> _
     Public Delegate Sub FetchFilesCompletedEventHandler(ByVal sender As Object, ByVal e As FetchFilesCompletedEventArgs)
 
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")> _
+    Public Delegate Sub UploadFilesCompletedEventHandler(ByVal sender As Object, ByVal e As UploadFilesCompletedEventArgs)
+
 End Namespace

@@ -397,4 +397,13 @@ Namespace APUpdateRefDev
         End Property
     End Class
 
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")> _
+    Public Delegate Sub CurrentFileListCompletedEventHandler(ByVal sender As Object, ByVal e As CurrentFileListCompletedEventArgs)
+
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")> _
+    Public Delegate Sub FetchFilesCompletedEventHandler(ByVal sender As Object, ByVal e As FetchFilesCompletedEventArgs)
+
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")> _
+    Public Delegate Sub UploadFilesCompletedEventHandler(ByVal sender As Object, ByVal e As UploadFilesCompletedEventArgs)
+
 End Namespace
