@@ -114,7 +114,10 @@ Namespace Global.PrimoSet
         End Function
 
         Private Sub Fail(ByVal code As Integer)
-            LastError = messages.ToString().Trim()
+            ' The error line, without the banner and stack dumps that go to the log.
+            Dim text = messages.ToString()
+            Dim at = text.IndexOf("Error:")
+            LastError = If(at >= 0, text.Substring(at).Split(ControlChars.Lf)(0).Trim(), text.Trim())
             If LastError = "" Then LastError = "Ghostscript error " & code
         End Sub
 

@@ -1,0 +1,126 @@
+Imports System.Diagnostics
+
+''' <summary>Issue 5: jobs become PDFs through PrimoPDF.ConvertPS with the settings the dialogs leave.</summary>
+Public Class ConversionTests
+    Implements IDisposable
+
+    Private ReadOnly dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(dir, True)
+    End Sub
+
+    Private Function Job(Optional ByVal body As String = "72 700 moveto (One) show showpage 72 700 moveto (Two) show showpage") As String
+        Dim ps = Path.Combine(dir, Path.GetRandomFileName() & ".ps")
+        File.WriteAllText(ps, "%!PS" & vbLf & "/Helvetica findfont 20 scalefont setfont" & vbLf & body & vbLf)
+        Return ps
+    End Function
+
+    Private Function Convert(ByVal pSet As PrimoSet.PrimoSet, Optional ByVal body As String = Nothing) As Integer
+        pSet.AppSet.OutputFileName = Path.Combine(dir, "out.pdf")
+        Return Global.PrimoPDF.PrimoPDF.ConvertPS(If(body Is Nothing, Job(), Job(body)), pSet)
+    End Function
+
+    Private Function PdfInfo(Optional ByVal password As String = Nothing) As String
+        Dim args = If(password Is Nothing, "", "-upw " & password & " ") & Path.Combine(dir, "out.pdf")
+        Dim p = Process.Start(New ProcessStartInfo("pdfinfo", args) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        Dim text = p.StandardOutput.ReadToEnd() & p.StandardError.ReadToEnd()
+        p.WaitForExit()
+        Return text
+    End Function
+
+    ''' <summary>Closes every message box shown while the action runs and returns their texts.</summary>
+    Friend Shared Function DismissMessages(ByVal action As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If f.Modal Then
+                                       seen.Add(String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & f.Text)
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+        End Try
+        Return seen
+    End Function
+
+    <Fact>
+    Public Sub JobBecomesPdfWithTheDocumentInfo()
+        Dim pSet As New PrimoSet.PrimoSet()
+        pSet.PDFSet.PredefinedSetting = "/ebook"
+        pSet.DocOps.DocTitle = "Quarterly: Report"
+        pSet.DocOps.DocAuthor = "Ann"
+        Assert.Equal(0, Convert(pSet))
+        Dim info = PdfInfo()
+        Assert.Matches("Title: +Quarterly: Report", info)
+        Assert.Matches("Author: +Ann", info)
+        Assert.Matches("Pages: +2", info)
+    End Sub
+
+    <Fact>
+    Public Sub CustomSettingsReachGhostscript()
+        Dim pSet As New PrimoSet.PrimoSet()
+        pSet.PDFSet.PredefinedSetting = ""
+        pSet.PDFSet.CompatabilityLevel = 3
+        pSet.PDFSet.ColorImageDownsampleType = 0
+        pSet.PDFSet.MonoImageFilter = 1
+        Assert.Equal(0, Convert(pSet))
+        Assert.Contains("-dDownsampleColorImages=false", pSet.PDFSet.CommandLine)
+        Assert.Contains("-dMonoImageFilter=/FlateEncode", pSet.PDFSet.CommandLine)
+        Assert.Matches("PDF version: +1.6", PdfInfo())
+    End Sub
+
+    <Fact>
+    Public Sub PasswordEncryptsWithThePermissionsAskedFor()
+        Dim pSet As New PrimoSet.PrimoSet()
+        With pSet.SecOps
+            .OpenPwd = True
+            .UserPassword = "secret"
+            .EncryptionKeyLength = 128
+            .EncryptionRevNumber = 3
+            .PermissionsVal = -3904 ' every right off, as SecProps gives it
+        End With
+        Assert.Equal(0, Convert(pSet))
+        Assert.Contains("Incorrect password", PdfInfo())
+        Assert.Contains("Encrypted:       yes (print:no copy:no change:no addNotes:no", PdfInfo("secret"))
+    End Sub
+
+    <Fact>
+    Public Sub AppendAddsTheNewPagesToTheExistingPdf()
+        Assert.Equal(0, Convert(New PrimoSet.PrimoSet()))
+        Dim pSet As New PrimoSet.PrimoSet()
+        pSet.AppSet.AppendFile = True
+        Assert.Equal(0, Convert(pSet))
+        Assert.Matches("Pages: +4", PdfInfo())
+    End Sub
+
+    <Fact>
+    Public Sub LogAndPostScriptCopyOnlyWhenAsked()
+        Assert.Equal(0, Convert(New PrimoSet.PrimoSet()))
+        Assert.False(File.Exists(Path.Combine(dir, "out.log")) Or File.Exists(Path.Combine(dir, "out.ps")))
+
+        Dim pSet As New PrimoSet.PrimoSet()
+        pSet.AppSet.GenConversionLog = True
+        pSet.AppSet.SavePS = True
+        Assert.Equal(0, Convert(pSet))
+        Assert.Contains("-sDEVICE=pdfwrite", File.ReadAllText(Path.Combine(dir, "out.log")))
+        Assert.True(File.Exists(Path.Combine(dir, "out.ps")))
+    End Sub
+
+    <Fact>
+    Public Sub BrokenJobGivesAnErrorAndNoPdf()
+        Dim pSet As New PrimoSet.PrimoSet()
+        Dim ret As Integer
+        Dim shown = DismissMessages(Sub() ret = Convert(pSet, "/foo bar baz"))
+        Assert.NotEqual(0, ret)
+        Assert.Contains("undefined", pSet.LastError)
+        Assert.Single(shown)
+        Assert.False(File.Exists(Path.Combine(dir, "out.pdf")))
+    End Sub
+End Class
