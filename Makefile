@@ -18,7 +18,22 @@ build:
 # The native stand-ins, beside the program and the tests (Mono finds them by PrimoPDF.exe.config's dllmap).
 stubs:
 	for d in $(APP) 002_PrimoPDF/tests/bin/$(CONF)/net48; do \
-	  gcc -shared -fPIC -o $$d/libkernel32stub.so stubs/kernel32stub.c; done
+	  gcc -shared -fPIC -o $$d/libkernel32stub.so stubs/kernel32stub.c; \
+	  gcc -shared -fPIC -o $$d/libmapi32stub.so stubs/mapi32stub.c; done
+
+# Registers the stand-ins in Mono's registry for a try (README, "Opening, e-mail and printing"): HKEY_CLASSES_ROOT
+# lives in $MONO_REGISTRY_PATH, else /etc/mono/registry. .pdf opens with stubs/pdf_opener.sh; .pdf and .txt
+# print (printto) with stubs/print_host.sh, which hands the job to this build's PrimoPDF.exe.
+.PHONY: register
+REG = $${MONO_REGISTRY_PATH:-/etc/mono/registry}/ClassesRoot
+regval = mkdir -p $(REG)/$(1) && printf '<values>\n<value name="" type="string">%s</value>\n</values>\n' '$(2)' > $(REG)/$(1)/values.xml
+PRINTTO = "$(CURDIR)/stubs/print_host.sh" "%1" "%2" "$(CURDIR)/$(APP)/PrimoPDF.exe"
+register:
+	$(call regval,.pdf,pdfstandin)
+	$(call regval,pdfstandin/shell/open/command,"$(CURDIR)/stubs/pdf_opener.sh" "%1")
+	$(call regval,pdfstandin/shell/printto/command,$(PRINTTO))
+	$(call regval,.txt,txtstandin)
+	$(call regval,txtstandin/shell/printto/command,$(PRINTTO))
 
 test: build test-003 test-002
 

@@ -907,7 +907,8 @@ Partial Public Class PrimoPDF
 
                         End If
                     Else
-                        Process.Start(PDFSet.AppSet.OutputFileName)
+                        ' The registered viewer gets the file, as the shell's open verb does it.
+                        Process.Start(defApp.Trim(), """" & PDFSet.AppSet.OutputFileName & """")
                     End If
 
             End Select

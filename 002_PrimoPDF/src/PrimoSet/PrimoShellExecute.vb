@@ -26,6 +26,8 @@ Namespace Global.PrimoSet
                 Dim appData = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\PrimoPDF"
                 Dim pSet As New PrimoSet(Path.Combine(appData, Global.PrimoPDF.My.Resources.SetFile))
                 pSet.AppSet.OutputFileName = Path.ChangeExtension(docFile, ".pdf")
+                ' A PDF document is not overwritten by its own print.
+                If pSet.AppSet.OutputFileName = docFile Then pSet.AppSet.OutputFileName = Path.ChangeExtension(docFile, ".print.pdf")
                 pSet.ToXmlFile(Path.Combine(appData, "PrimoShellSet.xml"))
 
                 Dim args = command.Replace("%1", docFile).Replace("%2", PrinterName)
