@@ -27,6 +27,8 @@ Public Class PrimoOptions
         StreamCtrl = New StreamlinePrimo(Settings)
         ' Must run after the panels are created, because SetOptionCtrl adds them to OptionDisplay.
         SetOptionCtrl(pSet.AppSet.LastOptionCtrl)
+        ' The tree selects its first node when it gets the focus unless one is selected already.
+        OptionTree.SelectedNode = OptionTree.Nodes.Find(Settings.AppSet.LastOptionCtrl, True).FirstOrDefault()
 
     End Sub
 
