@@ -29,27 +29,6 @@ Public Class ConversionTests
         Return text
     End Function
 
-    ''' <summary>Closes every message box shown while the action runs and returns their texts.</summary>
-    Friend Shared Function DismissMessages(ByVal action As Action) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim t As New Timer With {.Interval = 300}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Modal Then
-                                       seen.Add(String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & f.Text)
-                                       f.Close()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop()
-        End Try
-        Return seen
-    End Function
-
     <Fact>
     Public Sub JobBecomesPdfWithTheDocumentInfo()
         Dim pSet As New PrimoSet.PrimoSet()
@@ -117,7 +96,7 @@ Public Class ConversionTests
     Public Sub BrokenJobGivesAnErrorAndNoPdf()
         Dim pSet As New PrimoSet.PrimoSet()
         Dim ret As Integer
-        Dim shown = DismissMessages(Sub() ret = Convert(pSet, "/foo bar baz"))
+        Dim shown = ScreenTests.MessagesShownBy(Sub() ret = Convert(pSet, "/foo bar baz"))
         Assert.NotEqual(0, ret)
         Assert.Contains("undefined", pSet.LastError)
         Assert.Single(shown)

@@ -6,7 +6,7 @@ Imports Res = PrimoPDF.My.Resources.Resources
 Public Class ScreenTests
 
     ''' <summary>Runs act while a timer closes each message box it shows; returns their texts.</summary>
-    Private Shared Function MessagesShownBy(ByVal act As Action) As List(Of String)
+    Friend Shared Function MessagesShownBy(ByVal act As Action) As List(Of String)
         Dim shown As New List(Of String)
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()

@@ -88,9 +88,8 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub CheckLicenseAsksTheServiceAndGivesZeroWhenItRefuses()
-        Dim server = Process.Start(New ProcessStartInfo("python3", StubPath("license_server.py") & " 5081") With {.UseShellExecute = False, .RedirectStandardError = True})
+        Dim server = StartStub("license_server.py", "5081", 5081)
         Try
-            Threading.Thread.Sleep(1000)
             Assert.Equal(0, New PrimoSet.PrimoSet().CheckLicense(4, "SERIAL-1"))
         Finally
             server.Kill()
@@ -101,5 +100,20 @@ Public Class SettingsTests
 
     Friend Shared Function StubPath(ByVal name As String) As String
         Return Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs", name))
+    End Function
+
+    ''' <summary>Starts a stand-in server (its stderr kept) and waits until it takes connections on the port.</summary>
+    Friend Shared Function StartStub(ByVal script As String, ByVal args As String, ByVal port As Integer) As Process
+        Dim server = Process.Start(New ProcessStartInfo("python3", """" & StubPath(script) & """ " & args) With {.UseShellExecute = False, .RedirectStandardError = True})
+        For i = 1 To 100
+            Try
+                Using client As New Net.Sockets.TcpClient("127.0.0.1", port)
+                End Using
+                Exit For
+            Catch ex As Net.Sockets.SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+        Return server
     End Function
 End Class
