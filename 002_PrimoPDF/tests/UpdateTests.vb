@@ -25,22 +25,9 @@ Public Class UpdateTests
         listener.Start()
         Dim port As Integer = CType(listener.LocalEndpoint, IPEndPoint).Port
         listener.Stop()
-        Dim root As String = AppDomain.CurrentDomain.BaseDirectory
-        Do Until File.Exists(Path.Combine(root, "stubs", "update_server.py"))
-            root = Path.GetDirectoryName(root.TrimEnd("/"c, "\"c))
-        Loop
-        server = Process.Start(New ProcessStartInfo("python3", String.Format("""{0}"" ""{1}"" {2}", Path.Combine(root, "stubs", "update_server.py"), updates, port)) With {.UseShellExecute = False})
+        server = SettingsTests.StartStub("update_server.py", String.Format("""{0}"" {1}", updates, port), port)
         Dim settings As ApplicationSettingsBase = CType(GetType(APUpdate).Assembly.GetType("PrimoPDF.My.MySettings").GetProperty("Default").GetValue(Nothing), ApplicationSettingsBase)
         settings("PrimoPDF_APUpdateRef_Service") = "http://127.0.0.1:" & port & "/Service.asmx"
-        For i As Integer = 1 To 50
-            Try
-                Using client As New TcpClient("127.0.0.1", port)
-                End Using
-                Return
-            Catch ex As SocketException
-                Threading.Thread.Sleep(100)
-            End Try
-        Next
     End Sub
 
     ' Where APUpdate looks for a file whose destination is APP\<appDir>.
