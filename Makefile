@@ -21,9 +21,9 @@ stubs:
 	  gcc -shared -fPIC -o $$d/libkernel32stub.so stubs/kernel32stub.c; \
 	  gcc -shared -fPIC -o $$d/libmapi32stub.so stubs/mapi32stub.c; done
 
-# Registers the stand-ins in Mono's registry for a try (README, "Opening, e-mail and printing"): HKEY_CLASSES_ROOT
-# lives in $MONO_REGISTRY_PATH, else /etc/mono/registry. .pdf opens with stubs/pdf_opener.sh; .pdf and .txt
-# print (printto) with stubs/print_host.sh, which hands the job to this build's PrimoPDF.exe.
+# Registers the stand-ins in Mono's registry for a try (README, "Opening, e-mail, printing and content"):
+# HKEY_CLASSES_ROOT lives in $MONO_REGISTRY_PATH, else /etc/mono/registry. .pdf opens with stubs/pdf_opener.sh;
+# .pdf and .txt print (printto) with stubs/print_host.sh, which hands the job to this build's PrimoPDF.exe.
 .PHONY: register
 REG = $${MONO_REGISTRY_PATH:-/etc/mono/registry}/ClassesRoot
 regval = mkdir -p $(REG)/$(1) && printf '<values>\n<value name="" type="string">%s</value>\n</values>\n' '$(2)' > $(REG)/$(1)/values.xml

@@ -959,7 +959,7 @@ Partial Public Class PrimoPDF
         Try
 
             Dim AppInfo As New ProcessStartInfo
-            AppInfo.Arguments = PDFSet.AppSet.OutputFileName
+            AppInfo.Arguments = """" & PDFSet.AppSet.OutputFileName & """"
             AppInfo.FileName = AppPath
             AppInfo.UseShellExecute = True
             Process.Start(AppInfo)

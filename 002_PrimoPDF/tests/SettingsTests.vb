@@ -88,7 +88,12 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub CheckLicenseAsksTheServiceAndGivesZeroWhenItRefuses()
-        Dim server = StartStub("license_server.py", "5081", 5081)
+        Dim port = FreePort()
+        Dim cfg = Global.PrimoPDF.My.MySettings.Default
+        cfg("LicenseEndpoint") = "http://127.0.0.1:" & port
+        cfg("LicenseCNPJ") = "12345678000199"
+        cfg("LicenseAccessKey") = "test-key"
+        Dim server = StartStub("license_server.py", port.ToString(), port)
         Try
             Assert.Equal(0, New PrimoSet.PrimoSet().CheckLicense(4, "SERIAL-1"))
         Finally
@@ -97,6 +102,13 @@ Public Class SettingsTests
         Dim log = server.StandardError.ReadToEnd()
         Assert.Contains("PermissaoUso/Familia/2/Produto/4", log)
     End Sub
+
+    Friend Shared Function FreePort() As Integer
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        FreePort = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        listener.Stop()
+    End Function
 
     Friend Shared Function StubPath(ByVal name As String) As String
         Return Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs", name))

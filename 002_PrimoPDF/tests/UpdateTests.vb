@@ -21,13 +21,9 @@ Public Class UpdateTests
             File.WriteAllText(Path.Combine(updates, line.Split(" "c)(0)), "update " & line)
         Next
         File.WriteAllText(Path.Combine(updates, "manifest.txt"), manifest)
-        Dim listener As New TcpListener(IPAddress.Loopback, 0)
-        listener.Start()
-        Dim port As Integer = CType(listener.LocalEndpoint, IPEndPoint).Port
-        listener.Stop()
+        Dim port As Integer = SettingsTests.FreePort()
         server = SettingsTests.StartStub("update_server.py", String.Format("""{0}"" {1}", updates, port), port)
-        Dim settings As ApplicationSettingsBase = CType(GetType(APUpdate).Assembly.GetType("PrimoPDF.My.MySettings").GetProperty("Default").GetValue(Nothing), ApplicationSettingsBase)
-        settings("PrimoPDF_APUpdateRef_Service") = "http://127.0.0.1:" & port & "/Service.asmx"
+        Global.PrimoPDF.My.MySettings.Default("PrimoPDF_APUpdateRef_Service") = "http://127.0.0.1:" & port & "/Service.asmx"
     End Sub
 
     ' Where APUpdate looks for a file whose destination is APP\<appDir>.

@@ -63,6 +63,33 @@ Namespace My
                 Return CType(Me("PrimoPDF_APUpdateRefDev_Service"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:5081")>  _
+        Public ReadOnly Property LicenseEndpoint() As String
+            Get
+                Return CType(Me("LicenseEndpoint"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public ReadOnly Property LicenseCNPJ() As String
+            Get
+                Return CType(Me("LicenseCNPJ"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public ReadOnly Property LicenseAccessKey() As String
+            Get
+                Return CType(Me("LicenseAccessKey"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

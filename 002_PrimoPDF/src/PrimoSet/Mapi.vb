@@ -30,7 +30,7 @@ Namespace Global.PrimoSet
             Public type As IntPtr
         End Class
 
-        Private Declare Ansi Function MAPILogon Lib "MAPI32.DLL" (ByVal uiParam As IntPtr, ByVal profileName As String, ByVal password As String, ByVal flags As Integer, ByVal reserved As Integer, ByRef session As IntPtr) As Integer
+        Private Declare Ansi Function MAPILogon Lib "MAPI32.DLL" (ByVal uiParam As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal profileName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal password As String, ByVal flags As Integer, ByVal reserved As Integer, ByRef session As IntPtr) As Integer
         Private Declare Ansi Function MAPILogoff Lib "MAPI32.DLL" (ByVal session As IntPtr, ByVal uiParam As IntPtr, ByVal flags As Integer, ByVal reserved As Integer) As Integer
         Private Declare Ansi Function MAPISendMail Lib "MAPI32.DLL" (ByVal session As IntPtr, ByVal uiParam As IntPtr, ByVal message As MapiMessage, ByVal flags As Integer, ByVal reserved As Integer) As Integer
 

@@ -268,10 +268,10 @@ Namespace Global.PrimoSet
         ''' </summary>
         Public Function CheckLicense(ByVal moduleNo As Integer, ByVal snKey As String) As Integer
             Try
-                Dim cfg = System.Configuration.ConfigurationManager.AppSettings
-                Main.SetEndpoint(cfg("LicenseEndpoint"))
-                Main.SetCNPJ(cfg("LicenseCNPJ"))
-                Main.SetAccessKey(cfg("LicenseAccessKey"))
+                Dim cfg = Global.PrimoPDF.My.MySettings.Default
+                Main.SetEndpoint(cfg.LicenseEndpoint)
+                Main.SetCNPJ(cfg.LicenseCNPJ)
+                Main.SetAccessKey(cfg.LicenseAccessKey)
                 Main.InitializeLibrary()
                 Dim param As New LicenseValidationParamter With {.Familia = CInt(ProdutoTypes.PRINTER).ToString(), .Produto = moduleNo.ToString()}
                 Dim session As New SessionParameter With {.keyLicense = snKey, .Hostname = Environment.MachineName}
