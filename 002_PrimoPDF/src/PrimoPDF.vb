@@ -1337,7 +1337,8 @@ Partial Public Class PrimoPDF
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
 
-        Application.Exit()
+        ' Closing the window ends the program and, unlike Application.Exit under Mono, raises FormClosed.
+        Me.Close()
 
     End Sub
 
