@@ -15,8 +15,10 @@ build:
 	dotnet build 002_PrimoPDF/tests -c $(CONF)
 	$(MAKE) stubs
 
-# The native stand-ins, beside the program and the tests (Mono finds them by PrimoPDF.exe.config's dllmap).
+# The native stand-ins, beside the program and the tests (Mono finds them by PrimoPDF.exe.config's dllmap),
+# and the administrator updater's stand-in beside the program as Primo_Update.exe.
 stubs:
+	install -m 755 stubs/primo_update.sh $(APP)/Primo_Update.exe
 	for d in $(APP) 002_PrimoPDF/tests/bin/$(CONF)/net48; do \
 	  gcc -shared -fPIC -o $$d/libkernel32stub.so stubs/kernel32stub.c; \
 	  gcc -shared -fPIC -o $$d/libmapi32stub.so stubs/mapi32stub.c; done
