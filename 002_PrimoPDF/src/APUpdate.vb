@@ -57,7 +57,10 @@ Public Class APUpdate
                     End If
                     If (Path.GetFileName(dDir) = "PrimoPDF.exe") Then needAdmin = needAdmin Or req
                 Else
-                    If (Not fvi.FileVersion = fObj.FileVersion) Then
+                    ' An installed file of the same or a newer version is kept.
+                    Dim curVer, newVer As Version
+                    If (Not fvi.FileVersion = fObj.FileVersion) AndAlso Not (Version.TryParse(fvi.FileVersion, curVer) AndAlso _
+                        Version.TryParse(fObj.FileVersion, newVer) AndAlso curVer > newVer) Then
                         dList.Add(fObj)
                         needAdmin = needAdmin Or AdminNeeded
                     End If
@@ -136,6 +139,7 @@ Public Class APUpdate
                             uInfo.DispAdminPrompt = Not admin.DoNotAsk.Checked
                             UpdateLog("User Denied Administrator Update")
                         End If
+                        admin.Dispose()
 
                     ElseIf (Not uInfo.DispAdminPrompt And Not uInfo.AllowAdmin) Then
                         If uInfo.CheckNow Then

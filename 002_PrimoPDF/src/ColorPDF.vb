@@ -59,8 +59,11 @@ Public Class ColorPDF
             Exit Sub
         End If
 
-        Dim cval1 As Integer = Convert.ToInt32(ColorAbove.Text)
-        Dim cval2 As Integer = Convert.ToInt32(ColorTo.Text)
+        Dim cval1 As Integer
+        Dim cval2 As Integer
+        Integer.TryParse(ColorAbove.Text, cval1)
+        Integer.TryParse(ColorTo.Text, cval2)
+        ' Text that is not a whole number within Integer's range reads as 0 and fails this check.
         ' Above divided by To must lie between 1 and 10, so To 150 allows Above 150 to 1500; 300
         ' over 150 stores a threshold of 2.
         If ((cval1 <> 0) And (cval2 <> 0) And _
@@ -87,8 +90,10 @@ Public Class ColorPDF
             Exit Sub
         End If
 
-        Dim cval1 As Integer = Convert.ToInt32(ColorAbove.Text)
-        Dim cval2 As Integer = Convert.ToInt32(ColorTo.Text)
+        Dim cval1 As Integer
+        Dim cval2 As Integer
+        Integer.TryParse(ColorAbove.Text, cval1)
+        Integer.TryParse(ColorTo.Text, cval2)
         ' Above 300 allows To 30 to 300; the threshold is recomputed because it depends on both
         ' fields.
         If ((cval2 <> 0) And (cval1 <> 0) And _

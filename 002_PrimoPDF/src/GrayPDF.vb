@@ -57,9 +57,10 @@ Public Class GrayPDF
         End If
         Dim from As Integer
         Dim res As Integer
-        from = Convert.ToInt32(GrayAbove.Text)
-        res = Convert.ToInt32(GrayTo.Text)
+        Integer.TryParse(GrayAbove.Text, from)
+        Integer.TryParse(GrayTo.Text, res)
 
+        ' Text that is not a whole number within Integer's range reads as 0 and fails this check.
         ' Accepted only when from is 1 to 10 times res. With res 300, from may be 300 to 3000, and
         ' from 450 gives the ratio 1.5 because '/' divides as Double.
         If from <> 0 And res <> 0 And (from / res >= 1 And from / res <= 10) Then
@@ -83,8 +84,8 @@ Public Class GrayPDF
         End If
         Dim from As Integer
         Dim res As Integer
-        from = Convert.ToInt32(GrayAbove.Text)
-        res = Convert.ToInt32(GrayTo.Text)
+        Integer.TryParse(GrayAbove.Text, from)
+        Integer.TryParse(GrayTo.Text, res)
         ' This is the same ratio rule seen from the resolution side. With from 600, res may be 60
         ' to 600.
         If from <> 0 And res <> 0 And (from / res >= 1 And from / res <= 10) Then

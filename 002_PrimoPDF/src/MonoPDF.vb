@@ -73,9 +73,12 @@ Public Class MonoPDF : Inherits System.Windows.Forms.UserControl : Implements Cu
 
         End If
 
-        Dim intAbove As Integer = Convert.ToInt32(MonoAbove.Text)
-        Dim intTo As Integer = Convert.ToInt32(MonoTo.Text)
+        Dim intAbove As Integer
+        Dim intTo As Integer
+        Integer.TryParse(MonoAbove.Text, intAbove)
+        Integer.TryParse(MonoTo.Text, intTo)
 
+        ' Text that is not a whole number within Integer's range reads as 0 and fails this check.
         ' Integer / in VB yields a Double, so the ratio need not be whole: 600 above and 300 to
         ' give 2.0, which passes; the allowed range is 1 to 10 inclusive.
         If intAbove <> 0 And intTo <> 0 And intAbove / intTo >= 1 And intAbove / intTo <= 10 Then
@@ -112,8 +115,10 @@ Public Class MonoPDF : Inherits System.Windows.Forms.UserControl : Implements Cu
 
         End If
 
-        Dim intAbove As Integer = Convert.ToInt32(MonoAbove.Text)
-        Dim intTo As Integer = Convert.ToInt32(MonoTo.Text)
+        Dim intAbove As Integer
+        Dim intTo As Integer
+        Integer.TryParse(MonoAbove.Text, intAbove)
+        Integer.TryParse(MonoTo.Text, intTo)
 
         If intAbove <> 0 And intTo <> 0 And intAbove / intTo >= 1 And intAbove / intTo <= 10 Then
 

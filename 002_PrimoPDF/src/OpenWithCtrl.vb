@@ -24,6 +24,9 @@ Public Class OpenWithCtrl
         End Select
 
         ExePath.Text = settings.AppSet.PostCustomPath
+        ' The default viewer is checked from the start, so its choice raises no CheckedChanged.
+        ExePath.Enabled = CustomProgram.Checked
+        ExeBrowse.Enabled = CustomProgram.Checked
 
     End Sub
 

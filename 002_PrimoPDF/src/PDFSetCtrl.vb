@@ -26,14 +26,15 @@ Public Class PDFSetCtrl
     End Sub
 
     ''' <summary>
-    ''' Runs on Enter and on leaving the box; empty text restores the stored value instead of
-    ''' saving.
+    ''' Runs on Enter and on leaving the box; empty text, or text that is no whole number within
+    ''' Integer's range, restores the stored value instead of saving.
     ''' </summary>
     Public Sub ResolutionAccept()
-        If (Resolution.Text = String.Empty) Then
+        Dim res As Integer
+        If (Resolution.Text = String.Empty) OrElse Not Integer.TryParse(Resolution.Text, res) Then
             Resolution.Text = settings.PDFSet.Resolution.ToString
         Else
-            settings.PDFSet.Resolution = Convert.ToInt32(Resolution.Text)
+            settings.PDFSet.Resolution = res
         End If
     End Sub
 

@@ -9,6 +9,12 @@ Partial Class PrimoOptions
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
+            ' Panels not shown at the end are no longer children of the form, so the form does not dispose them.
+            If disposing Then
+                For Each panel As Control In New Control() {NotCtrl, UpCtrl, OpSaveCtrl, GenCtrl, TroCtrl, OpenCtrl, StreamCtrl}
+                    panel.Dispose()
+                Next
+            End If
         Finally
             MyBase.Dispose(disposing)
         End Try

@@ -836,8 +836,8 @@ Partial Public Class PrimoPDF
         End If
 
         ' Check success, if fail, report it
-        If ConvSuccess = 0 And PDFSet.AppSet.PostProcess <> 3 Then
-            HandlePostProcess()
+        If ConvSuccess = 0 Then
+            If PDFSet.AppSet.PostProcess <> 3 Then HandlePostProcess()
         Else
             Dim err As String = PDFSet.LastError
 
@@ -981,6 +981,7 @@ Partial Public Class PrimoPDF
 
         Catch ex As Exception
             ReportError(ex)
+            Return -1
         End Try
 
     End Function
@@ -1017,8 +1018,8 @@ Partial Public Class PrimoPDF
 
             delta = dt.ToUniversalTime() - dt
 
-            Dim buf As String = String.Format("{0:yyyy}{0:MM}{0:dd}{0:HH}{0:mm}{0:ss}{1:00}'{2:00}'", dt, _
-                                              -1 * delta.TotalHours, delta.Minutes)
+            Dim buf As String = String.Format("{0:yyyy}{0:MM}{0:dd}{0:HH}{0:mm}{0:ss}{1}{2:hh}'{2:mm}'", dt, _
+                                              If(delta > TimeSpan.Zero, "-", "+"), delta)
 
             M1 = String.Format("{0}{1}/CreationDate (D:{2})", M1, Environment.NewLine, buf)
 
@@ -1312,7 +1313,7 @@ Partial Public Class PrimoPDF
 
             delta = dt.ToUniversalTime() - dt
 
-            Dim buf As String = String.Format("{0:yyyy}{0:MM}{0:dd}{0:HH}{0:mm}{0:ss}{1:00}'{2:00}'", dt, -1 * delta.TotalHours, delta.Minutes)
+            Dim buf As String = String.Format("{0:yyyy}{0:MM}{0:dd}{0:HH}{0:mm}{0:ss}{1}{2:hh}'{2:mm}'", dt, If(delta > TimeSpan.Zero, "-", "+"), delta)
 
             s6 = "/CreationDate (D:" + buf + ")"
             File.AppendAllText(psFilePath, s6)
@@ -1557,7 +1558,8 @@ Partial Public Class PrimoPDF
                 IO.File.Delete(PDFSet.AppSet.OutputFileName)
             End If
 
-            wbContent.Navigate(complete_url)
+            ' A failed upload ("-1") does not go on to the completion page.
+            If retStr <> "-1" Then wbContent.Navigate(complete_url)
         End If
 
 
@@ -1569,15 +1571,17 @@ Partial Public Class PrimoPDF
 
     Private Function PUTFilesToURL(ByVal url As String, ByVal file As String) As String
 
+        Dim fs As FileStream = Nothing
+        Dim newStream As Stream = Nothing
         Try
-            Dim fs As New FileStream(file, FileMode.Open)
+            fs = New FileStream(file, FileMode.Open)
             Dim req As HttpWebRequest = CType(WebRequest.Create(url), HttpWebRequest)
             req.Method = "PUT"
             req.ContentLength = fs.Length
             req.AllowWriteStreamBuffering = True
 
             req.Credentials = CredentialCache.DefaultCredentials
-            Dim newStream As Stream = req.GetRequestStream()
+            newStream = req.GetRequestStream()
 
             Dim pbuff() As Byte = New [Byte](CInt(fs.Length)) {}
             Dim pLen As Integer = fs.Read(pbuff, 0, CInt(fs.Length))
@@ -1605,6 +1609,9 @@ Partial Public Class PrimoPDF
             Return retStr
 
         Catch ex As Exception
+            ' The file is deleted after the upload, so neither stream may stay open.
+            If fs IsNot Nothing Then fs.Close()
+            If newStream IsNot Nothing Then newStream.Close()
             Return "-1"
         End Try
 
@@ -1621,7 +1628,7 @@ Partial Public Class PrimoPDF
 
         ' Navigate to php invocation
         Me.wbContent.AllowNavigation = True
-        wbContent.Navigate(New Uri("http://php.ixmevia.com/ext-2.1/primofaxui/staging/login.php?mid=" & Me.machineID))
+        wbContent.Navigate(New Uri("https://php.ixmevia.com/ext-2.1/primofaxui/staging/login.php?mid=" & Me.machineID))
         wbContent.BringToFront()
 
         Me.ExpandBrowser.Enabled = True

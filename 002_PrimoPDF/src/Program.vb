@@ -100,10 +100,13 @@ Public Class Program
         ' shows the dialog across all sessions.
         Dim sema = New System.Threading.Semaphore(1, 1, name)
         ' Waits just 1 ms; if another process holds the semaphore, this run returns without
-        ' showing anything. It is held until the dialog's message loop ends.
+        ' showing anything. It is held until the dialog's message loop ends, or it throws.
         If sema.WaitOne(1, False) Then
-            RunPrimoDialog(pSet)
-            sema.Release()
+            Try
+                RunPrimoDialog(pSet)
+            Finally
+                sema.Release()
+            End Try
         End If
     End Sub
 
@@ -113,7 +116,8 @@ Public Class Program
         ' older systems skip the call.
         If Environment.OSVersion.Version.Major > 5 Then
             If startArg.Length > 0 Then pSet.AppSet.RestartInputPostScript = startArg
-            RegisterApplicationRestart(startArg, 0)
+            ' Quoted, so a path with spaces comes back as one argument.
+            RegisterApplicationRestart(If(startArg.Length > 0, """" & startArg & """", startArg), 0)
         End If
     End Sub
 

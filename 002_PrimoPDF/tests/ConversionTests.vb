@@ -92,6 +92,57 @@ Public Class ConversionTests
         Assert.True(File.Exists(Path.Combine(dir, "out.ps")))
     End Sub
 
+    ''' <summary>
+    ''' Creates the PDF of a job in the window as a user does: "Save in a chosen folder" (its dialog accepted on the
+    ''' folder offered), the choice after creating, then Create PDF. Returns the messages shown.
+    ''' </summary>
+    Private Function CreateInWindow(ByVal pSet As PrimoSet.PrimoSet, ByVal folder As String, ByVal afterwards As Integer) As List(Of String)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", dir)
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", dir)
+        pSet.AppSet.InputPostscript = Job()
+        pSet.AppSet.OutputPath = folder
+        Dim win As New Global.PrimoPDF.PrimoPDF(pSet)
+        win.Show()
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f.Modal AndAlso f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick()
+                               Next
+                           End Sub
+        t.Start()
+        win.SaveAsBox.SelectedIndex = 1
+        t.Stop()
+        pSet.AppSet.PostProcess = afterwards
+        Return ScreenTests.MessagesShownBy(AddressOf win.btnCreate.PerformClick)
+    End Function
+
+    <Fact>
+    Public Sub CreatePdfInTheChosenFolderWithNothingToDoAfterwardsShowsNoFailure()
+        Dim pSet As New PrimoSet.PrimoSet()
+        Assert.Empty(CreateInWindow(pSet, dir, 3))
+        Assert.Equal(Path.Combine(dir, Path.GetFileNameWithoutExtension(pSet.AppSet.InputPostscript) & ".pdf"), pSet.AppSet.OutputFileName)
+        Assert.True(File.Exists(pSet.AppSet.OutputFileName))
+    End Sub
+
+    <Fact>
+    Public Sub TheChosenProgramOpensThePdfWithItsPathAsOneArgument()
+        Dim folder = Directory.CreateDirectory(Path.Combine(dir, "My Documents")).FullName
+        Dim received = Path.Combine(dir, "args.txt")
+        Dim viewer = Path.Combine(dir, "viewer")
+        File.WriteAllText(viewer, "#!/bin/sh" & vbLf & "printf '%s\n' ""$@"" > '" & received & ".part' && mv '" & received & ".part' '" & received & "'" & vbLf)
+        Process.Start("chmod", "+x " & viewer).WaitForExit()
+        Dim pSet As New PrimoSet.PrimoSet()
+        pSet.AppSet.OpenPDF = PrimoSet.OpenPDFType.CustomProgram
+        pSet.AppSet.PostCustomPath = viewer
+
+        Assert.Empty(CreateInWindow(pSet, folder, PrimoSet.PostConvType.OpenView))
+        For i = 1 To 50
+            If File.Exists(received) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Equal({Path.Combine(folder, Path.GetFileNameWithoutExtension(pSet.AppSet.InputPostscript) & ".pdf")}, File.ReadAllLines(received))
+    End Sub
+
     <Fact>
     Public Sub BrokenJobGivesAnErrorAndNoPdf()
         Dim pSet As New PrimoSet.PrimoSet()

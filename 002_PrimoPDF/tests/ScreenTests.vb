@@ -97,6 +97,37 @@ Public Class ScreenTests
         Assert.Equal(1.5, pdf.ColorImageDownsampleThreshold)
     End Sub
 
+    ''' <summary>Types a number too large for an Integer, accepts it, and asserts the box shows the stored value again.</summary>
+    Private Shared Sub AssertTooLargePutBack(ByVal box As TextBox, ByVal accept As Action)
+        Dim stored = box.Text
+        box.Text = "99999999999"
+        MessagesShownBy(accept)
+        Assert.Equal(stored, box.Text)
+    End Sub
+
+    <Fact>
+    Public Sub NumbersTooLargeForAnIntegerArePutBackInEveryPanel()
+        Dim dlg As New CustomPrefs(New PrimoSet.PrimoSet())
+        dlg.Show()
+        Dim color = CType(dlg.CtrlDisplay.Controls(0), ColorPDF)
+        Dim gray = CType(dlg.CtrlDisplay.Controls(1), GrayPDF)
+        Dim mono = CType(dlg.CtrlDisplay.Controls(2), MonoPDF)
+        AssertTooLargePutBack(color.ColorAbove, AddressOf color.ColorAboveAccept)
+        AssertTooLargePutBack(color.ColorTo, AddressOf color.ColorToAccept)
+        AssertTooLargePutBack(gray.GrayAbove, AddressOf gray.GrayAboveAccept)
+        AssertTooLargePutBack(gray.GrayTo, AddressOf gray.GrayToAccept)
+        AssertTooLargePutBack(mono.MonoAbove, AddressOf mono.MonoAboveAccept)
+        AssertTooLargePutBack(mono.MonoTo, AddressOf mono.MonoToAccept)
+
+        Dim pSet As New PrimoSet.PrimoSet()
+        pSet.AppSet.LastOptionCtrl = "PDFSettings"
+        Dim opts As New PrimoOptions(pSet)
+        opts.Show()
+        Dim pdf = CType(opts.OptionDisplay.Controls(0), PDFSetCtrl)
+        AssertTooLargePutBack(pdf.Resolution, AddressOf pdf.ResolutionAccept)
+        Assert.Equal(pSet.PDFSet.Resolution, opts.Settings.PDFSet.Resolution)
+    End Sub
+
     <Fact>
     Public Sub OptionsOpensOnTheLastPageAndEachNodeShowsItsPanel()
         Dim pSet As New PrimoSet.PrimoSet()
