@@ -1,6 +1,6 @@
 Imports System.Diagnostics
 
-''' <summary>Issue 5: jobs become PDFs through PrimoPDF.ConvertPS with the settings the dialogs leave.</summary>
+''' <summary>Jobs become PDFs through PrimoPDF.ConvertPS with the settings the dialogs leave.</summary>
 Public Class ConversionTests
     Implements IDisposable
 

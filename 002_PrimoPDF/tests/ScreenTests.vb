@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports PrimoPDF
 Imports Res = PrimoPDF.My.Resources.Resources
 
-''' <summary>Issue 4: the screens that open from the main window and edit its settings.</summary>
+''' <summary>The screens that open from the main window and edit its settings.</summary>
 Public Class ScreenTests
 
     ''' <summary>Runs act while a timer closes each message box it shows; returns their texts.</summary>

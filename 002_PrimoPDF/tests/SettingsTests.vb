@@ -3,7 +3,7 @@ Imports System.Reflection
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>Issue 3: settings saved from the main window, read back at start, and the licence check.</summary>
+''' <summary>Settings saved from the main window, read back at start, and the licence check.</summary>
 Public Class SettingsTests
     Implements IDisposable
 

@@ -1,4 +1,4 @@
-''' <summary>Issue 6: shell conversion, printing a document, e-mail through Simple MAPI, and the content database.</summary>
+''' <summary>Shell conversion, printing a document, e-mail through Simple MAPI, and the content database.</summary>
 Public Class ShellTests
     Implements IDisposable
 
