@@ -93,9 +93,8 @@ Partial Public Class PrimoPDF
         ' If system message is query in OS to close APp
         If msg.Msg = WM_QUERYENDSESSION Then
             If msg.LParam.ToInt32 = ENDSESSION_CLOSEAPP Then
-                Dim result As IntPtr = New IntPtr(1)
                 ' Return true for system to close app
-                msg.Result = result
+                msg.Result = New IntPtr(1)
             End If
 
             ' If system message is app should be closing
@@ -429,8 +428,7 @@ Partial Public Class PrimoPDF
                 wbContent.Navigate(navto)
                 Me.wbContent.AllowNavigation = False
             Else
-                Dim temp3 As String = My.Resources.Resources.ContentURL
-                wbContent.Navigate(New Uri(temp3))
+                wbContent.Navigate(New Uri(My.Resources.Resources.ContentURL))
                 Me.Refresh()
                 Me.wbContent.AllowNavigation = False
             End If
@@ -1254,14 +1252,9 @@ Partial Public Class PrimoPDF
 
     Private Shared Function StringToHex(ByVal str As String) As String
         Dim ret As String = "FEFF"
-        Dim tmpInt As Integer
 
         For i As Integer = 0 To str.Length - 1
-            Dim ch As Char = str.Chars(i)
-
-            tmpInt = AscW(ch)
-
-            ret += tmpInt.ToString("x4")
+            ret += AscW(str.Chars(i)).ToString("x4")
         Next
 
         Return ret
@@ -1274,37 +1267,26 @@ Partial Public Class PrimoPDF
                 Return False
             End If
 
-            Dim M1 As String = "[ /Creator (" & My.Resources.Resources.Creator & ")"
-
             ' Write the pdf marks
-            File.AppendAllText(psFilePath, M1)
-
-            Dim M2, M3, M4, M5, M7 As String
-            Dim s6 As String
+            File.AppendAllText(psFilePath, "[ /Creator (" & My.Resources.Resources.Creator & ")")
 
             If pSet.DocOps.DocSubject <> "" Then
-                M7 = "/Subject <" & StringToHex(pSet.DocOps.DocSubject) & ">"
-                File.AppendAllText(psFilePath, M7)
+                File.AppendAllText(psFilePath, "/Subject <" & StringToHex(pSet.DocOps.DocSubject) & ">")
             End If
 
             If pSet.DocOps.DocTitle <> "" Then
-                M2 = "/Title <" & StringToHex(pSet.DocOps.DocTitle) & ">"
-                File.AppendAllText(psFilePath, M2)
+                File.AppendAllText(psFilePath, "/Title <" & StringToHex(pSet.DocOps.DocTitle) & ">")
             End If
 
             If pSet.DocOps.DocAuthor <> "" Then
-                M3 = "/Author <" & StringToHex(pSet.DocOps.DocAuthor) & ">"
-                File.AppendAllText(psFilePath, M3)
+                File.AppendAllText(psFilePath, "/Author <" & StringToHex(pSet.DocOps.DocAuthor) & ">")
             End If
 
             If pSet.DocOps.DocKeywords <> "" Then
-                M4 = "/Keywords <" & StringToHex(pSet.DocOps.DocKeywords) & ">"
-                File.AppendAllText(psFilePath, M4)
+                File.AppendAllText(psFilePath, "/Keywords <" & StringToHex(pSet.DocOps.DocKeywords) & ">")
             End If
 
-            M5 = "/Producer (" & My.Resources.Resources.Producer & ")"
-
-            File.AppendAllText(psFilePath, M5)
+            File.AppendAllText(psFilePath, "/Producer (" & My.Resources.Resources.Producer & ")")
 
             Dim dt As DateTime
             Dim delta As TimeSpan
@@ -1315,11 +1297,9 @@ Partial Public Class PrimoPDF
 
             Dim buf As String = String.Format("{0:yyyy}{0:MM}{0:dd}{0:HH}{0:mm}{0:ss}{1}{2:hh}'{2:mm}'", dt, If(delta > TimeSpan.Zero, "-", "+"), delta)
 
-            s6 = "/CreationDate (D:" + buf + ")"
-            File.AppendAllText(psFilePath, s6)
+            File.AppendAllText(psFilePath, "/CreationDate (D:" + buf + ")")
 
-            s6 = "/ModDate (D:" + buf + ")"
-            File.AppendAllText(psFilePath, s6)
+            File.AppendAllText(psFilePath, "/ModDate (D:" + buf + ")")
 
 
             File.AppendAllText(psFilePath, "/DOCINFO pdfmark")
@@ -1584,7 +1564,7 @@ Partial Public Class PrimoPDF
             newStream = req.GetRequestStream()
 
             Dim pbuff() As Byte = New [Byte](CInt(fs.Length)) {}
-            Dim pLen As Integer = fs.Read(pbuff, 0, CInt(fs.Length))
+            fs.Read(pbuff, 0, CInt(fs.Length))
 
             newStream.Write(pbuff, 0, CInt(fs.Length))
             fs.Close()
@@ -1600,7 +1580,6 @@ Partial Public Class PrimoPDF
             Dim reader As New StreamReader(responseStream)
 
             Dim retStr As String = reader.ReadToEnd
-            Dim stat As Integer = CInt(response.StatusCode)
 
             wr.Close()
 
