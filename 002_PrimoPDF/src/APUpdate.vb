@@ -74,11 +74,10 @@ Public Class APUpdate
 
     Private Sub CallAdminUpdate()
         If (needAdmin) Then
-            Dim p As Process
             Dim si As ProcessStartInfo
             Dim procParams As String = uInfo.AppID.ToString + " " + uInfo.AppVer + " " + uInfo.AppName
             si = New ProcessStartInfo(Application.StartupPath + "\Primo_Update.exe", procParams)
-            p = Process.Start(si)
+            Process.Start(si)
             FileList = Nothing
         End If
 
@@ -109,9 +108,8 @@ Public Class APUpdate
 
                 If (Not update) Then
                     'No Updates needed because existing files are same or newer version
-                    Dim rval As DialogResult
                     If uInfo.CheckNow Then
-                        rval = MessageBox.Show(String.Format(My.Resources.NoUpdates, uInfo.AppName), _
+                        MessageBox.Show(String.Format(My.Resources.NoUpdates, uInfo.AppName), _
                         String.Format(My.Resources.Updater, uInfo.AppName), MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End If
                     Return False
@@ -155,8 +153,7 @@ Public Class APUpdate
 
 
                 If uInfo.CheckNow Then
-                    Dim rval As DialogResult
-                    rval = MessageBox.Show(String.Format(My.Resources.NoUpdates, uInfo.AppName), _
+                    MessageBox.Show(String.Format(My.Resources.NoUpdates, uInfo.AppName), _
                     String.Format(My.Resources.Updater, uInfo.AppName), MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
                 Return False
@@ -164,8 +161,7 @@ Public Class APUpdate
         Catch ex As Exception
             If uInfo.CheckNow Then
 
-                Dim rval As DialogResult
-                rval = MessageBox.Show(String.Format(My.Resources.ErrorCheck, uInfo.AppName), _
+                MessageBox.Show(String.Format(My.Resources.ErrorCheck, uInfo.AppName), _
                 String.Format(My.Resources.Updater, uInfo.AppName), MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
             Return False

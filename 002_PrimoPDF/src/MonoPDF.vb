@@ -1,4 +1,5 @@
-Public Class MonoPDF : Inherits System.Windows.Forms.UserControl : Implements CustomPanel
+Public Class MonoPDF
+    Implements CustomPanel
 
     Dim pS As New PrimoSet.PrimoSet
 

@@ -95,7 +95,6 @@ Public Class Program
 
     Private Shared Sub RunSingleInstance(ByRef pSet As PrimoSet.PrimoSet)
         Dim name = "Global\PrimoPDF_Instance"
-        Dim once As Boolean = False
         ' Named machine-wide semaphore with a count of one, so only one process at a time
         ' shows the dialog across all sessions.
         Dim sema = New System.Threading.Semaphore(1, 1, name)
