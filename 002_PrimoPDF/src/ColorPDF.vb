@@ -59,25 +59,25 @@ Public Class ColorPDF
             Exit Sub
         End If
 
-        Dim cval1 As Integer
-        Dim cval2 As Integer
-        Integer.TryParse(ColorAbove.Text, cval1)
-        Integer.TryParse(ColorTo.Text, cval2)
+        Dim intAbove As Integer
+        Dim intTo As Integer
+        Integer.TryParse(ColorAbove.Text, intAbove)
+        Integer.TryParse(ColorTo.Text, intTo)
         ' Text that is not a whole number within Integer's range reads as 0 and fails this check.
         ' Above divided by To must lie between 1 and 10, so To 150 allows Above 150 to 1500; 300
         ' over 150 stores a threshold of 2.
-        If ((cval1 <> 0) And (cval2 <> 0) And _
-            (cval1 / cval2 >= 1 And cval1 / cval2 <= 10)) Then
-            pS.PDFSet.ColorImageDownsampleFrom = cval1
-            pS.PDFSet.ColorImageDownsampleThreshold = cval1 / cval2
+        If ((intAbove <> 0) And (intTo <> 0) And _
+            (intAbove / intTo >= 1 And intAbove / intTo <= 10)) Then
+            pS.PDFSet.ColorImageDownsampleFrom = intAbove
+            pS.PDFSet.ColorImageDownsampleThreshold = intAbove / intTo
         Else
             Dim strErr As String = My.Resources.Resources.PPILimit
 
             ' The To value fills {0} and {1}, and ten times it fills {2}, giving the allowed range
             ' for Above.
-            strErr = strErr.Replace("{0}", cval2.ToString())
-            strErr = strErr.Replace("{1}", cval2.ToString())
-            strErr = strErr.Replace("{2}", (cval2 * 10).ToString())
+            strErr = strErr.Replace("{0}", intTo.ToString())
+            strErr = strErr.Replace("{1}", intTo.ToString())
+            strErr = strErr.Replace("{2}", (intTo * 10).ToString())
             MessageBox.Show(strErr, "PrimoPDF")
             ColorAbove.Text = pS.PDFSet.ColorImageDownsampleFrom.ToString()
         End If
@@ -90,22 +90,22 @@ Public Class ColorPDF
             Exit Sub
         End If
 
-        Dim cval1 As Integer
-        Dim cval2 As Integer
-        Integer.TryParse(ColorAbove.Text, cval1)
-        Integer.TryParse(ColorTo.Text, cval2)
+        Dim intAbove As Integer
+        Dim intTo As Integer
+        Integer.TryParse(ColorAbove.Text, intAbove)
+        Integer.TryParse(ColorTo.Text, intTo)
         ' Above 300 allows To 30 to 300; the threshold is recomputed because it depends on both
         ' fields.
-        If ((cval2 <> 0) And (cval1 <> 0) And _
-            (cval1 / cval2 >= 1 And cval1 / cval2 <= 10)) Then
-            pS.PDFSet.ColorImageResolution = cval2
-            pS.PDFSet.ColorImageDownsampleThreshold = cval1 / cval2
+        If ((intTo <> 0) And (intAbove <> 0) And _
+            (intAbove / intTo >= 1 And intAbove / intTo <= 10)) Then
+            pS.PDFSet.ColorImageResolution = intTo
+            pS.PDFSet.ColorImageDownsampleThreshold = intAbove / intTo
         Else
             Dim strErr As String = My.Resources.Resources.ResLimit
-            strErr = strErr.Replace("{0}", cval1.ToString)
+            strErr = strErr.Replace("{0}", intAbove.ToString)
             ' Division gives a decimal, so Above 305 shows a lower limit of 30.5.
-            strErr = strErr.Replace("{1}", (cval1 / 10).ToString())
-            strErr = strErr.Replace("{2}", cval1.ToString)
+            strErr = strErr.Replace("{1}", (intAbove / 10).ToString())
+            strErr = strErr.Replace("{2}", intAbove.ToString)
             MessageBox.Show(strErr, "PrimoPDF")
             ColorTo.Text = pS.PDFSet.ColorImageResolution.ToString()
         End If

@@ -13,7 +13,7 @@ Public Class GrayPDF
         CheckForNoDownsample()
     End Function
 
-    Sub New(ByVal pdfset As primoset.PrimoSet)
+    Sub New(ByVal pdfset As PrimoSet.PrimoSet)
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
@@ -67,12 +67,12 @@ Public Class GrayPDF
             pS.PDFSet.GrayImageDownsampleFrom = from
             pS.PDFSet.GrayImageDownsampleThreshold = from / res
         Else
-            Dim o As String = My.Resources.PPILimit
-            o = o.Replace("{0}", res.ToString)
-            o = o.Replace("{1}", res.ToString)
+            Dim strErr As String = My.Resources.PPILimit
+            strErr = strErr.Replace("{0}", res.ToString)
+            strErr = strErr.Replace("{1}", res.ToString)
             ' {2} receives the highest allowed value, res * 10.
-            o = o.Replace("{2}", (res * 10).ToString)
-            MessageBox.Show(o, "PrimoPDF")
+            strErr = strErr.Replace("{2}", (res * 10).ToString)
+            MessageBox.Show(strErr, "PrimoPDF")
             GrayAbove.Text = pS.PDFSet.GrayImageDownsampleFrom.ToString
         End If
     End Sub
@@ -92,12 +92,12 @@ Public Class GrayPDF
             pS.PDFSet.GrayImageResolution = res
             pS.PDFSet.GrayImageDownsampleThreshold = from / res
         Else
-            Dim o As String = My.Resources.ResLimit
-            o = o.Replace("{0}", from.ToString)
+            Dim strErr As String = My.Resources.ResLimit
+            strErr = strErr.Replace("{0}", from.ToString)
             ' from / 10 is a Double, so from 65 shows as 6.5.
-            o = o.Replace("{1}", (from / 10).ToString)
-            o = o.Replace("{2}", from.ToString)
-            MessageBox.Show(o, "PrimoPDF")
+            strErr = strErr.Replace("{1}", (from / 10).ToString)
+            strErr = strErr.Replace("{2}", from.ToString)
+            MessageBox.Show(strErr, "PrimoPDF")
             GrayTo.Text = pS.PDFSet.GrayImageResolution.ToString
         End If
     End Sub

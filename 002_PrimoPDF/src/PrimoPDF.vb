@@ -140,7 +140,7 @@ Partial Public Class PrimoPDF
         Dim cachedName As String = Nothing
         Dim origName As String = ""
 
-        Dim validChar As Boolean = False
+        Dim invalidChar As Boolean = False
 
         ' Open stream to file to read title
         Dim rdr As New StreamReader(psFilepath)
@@ -174,7 +174,7 @@ Partial Public Class PrimoPDF
                     cachedName = cachedName.Replace("/", "_")
                     cachedName = cachedName.Replace("""", "_")
 
-                    validChar = True
+                    invalidChar = True
                 End If
 
                 cachedName = System.IO.Path.GetFileNameWithoutExtension(cachedName) & ".pdf"
@@ -186,7 +186,7 @@ Partial Public Class PrimoPDF
 
         End While
 
-        If validChar And PDFSet.AppSet.DispInvalidCharacterPrompt Then
+        If invalidChar And PDFSet.AppSet.DispInvalidCharacterPrompt Then
 
             Dim dlg As New InvalidCharDlg(origName, cachedName)
             dlg.InvShowEach.Checked = PDFSet.AppSet.DispInvalidCharacterPrompt
@@ -987,27 +987,27 @@ Partial Public Class PrimoPDF
     Private Shared Function AddPDFMarks(ByRef ConvProps As PrimoSet.PrimoSet) As String
         Try
 
-            Dim M1 As String = ""
+            Dim marks As String = ""
 
-            M1 = String.Format("[ /Creator <{0}>", StringToHex("PDF360"))
+            marks = String.Format("[ /Creator <{0}>", StringToHex("PDF360"))
 
             If ConvProps.DocOps.DocSubject <> "" Then
-                M1 = String.Format("{0}{1}/Subject <{2}>", M1, Environment.NewLine, StringToHex(ConvProps.DocOps.DocSubject))
+                marks = String.Format("{0}{1}/Subject <{2}>", marks, Environment.NewLine, StringToHex(ConvProps.DocOps.DocSubject))
             End If
 
             If ConvProps.DocOps.DocTitle <> "" Then
-                M1 = String.Format("{0}{1}/Title <{2}>", M1, Environment.NewLine, StringToHex(ConvProps.DocOps.DocTitle))
+                marks = String.Format("{0}{1}/Title <{2}>", marks, Environment.NewLine, StringToHex(ConvProps.DocOps.DocTitle))
             End If
 
             If ConvProps.DocOps.DocAuthor <> "" Then
-                M1 = String.Format("{0}{1}/Author <{2}>", M1, Environment.NewLine, StringToHex(ConvProps.DocOps.DocAuthor))
+                marks = String.Format("{0}{1}/Author <{2}>", marks, Environment.NewLine, StringToHex(ConvProps.DocOps.DocAuthor))
             End If
 
             If ConvProps.DocOps.DocKeywords <> "" Then
-                M1 = String.Format("{0}{1}/Keywords <{2}>", M1, Environment.NewLine, StringToHex(ConvProps.DocOps.DocKeywords))
+                marks = String.Format("{0}{1}/Keywords <{2}>", marks, Environment.NewLine, StringToHex(ConvProps.DocOps.DocKeywords))
             End If
 
-            M1 = String.Format("{0}{1}/Producer <{2}>", M1, Environment.NewLine, StringToHex("syneTix, Inc."))
+            marks = String.Format("{0}{1}/Producer <{2}>", marks, Environment.NewLine, StringToHex("syneTix, Inc."))
 
             Dim dt As DateTime
             Dim delta As TimeSpan
@@ -1019,13 +1019,13 @@ Partial Public Class PrimoPDF
             Dim buf As String = String.Format("{0:yyyy}{0:MM}{0:dd}{0:HH}{0:mm}{0:ss}{1}{2:hh}'{2:mm}'", dt, _
                                               If(delta > TimeSpan.Zero, "-", "+"), delta)
 
-            M1 = String.Format("{0}{1}/CreationDate (D:{2})", M1, Environment.NewLine, buf)
+            marks = String.Format("{0}{1}/CreationDate (D:{2})", marks, Environment.NewLine, buf)
 
-            M1 = String.Format("{0}{1}/ModDate (D:{2})", M1, Environment.NewLine, buf)
+            marks = String.Format("{0}{1}/ModDate (D:{2})", marks, Environment.NewLine, buf)
 
-            M1 = String.Format("{0}{1}/DOCINFO pdfmark", M1, Environment.NewLine)
+            marks = String.Format("{0}{1}/DOCINFO pdfmark", marks, Environment.NewLine)
 
-            Return M1
+            Return marks
 
         Catch ex As Exception
             ReportError(ex.Message)
@@ -1037,7 +1037,7 @@ Partial Public Class PrimoPDF
 
         Try
 
-            Dim hisLog As Boolean = pSet.AppSet.GenConversionLog
+            Dim keepLog As Boolean = pSet.AppSet.GenConversionLog
             Dim finFile As String = pSet.AppSet.OutputFileName
 
             pSet.AppSet.OutputFileName = System.IO.Path.GetTempFileName
@@ -1090,9 +1090,9 @@ Partial Public Class PrimoPDF
                     gs = Nothing
                 End If
 
-                If Not hisLog And File.Exists(pSet.AppSet.ConversionLogPath) Then
+                If Not keepLog And File.Exists(pSet.AppSet.ConversionLogPath) Then
                     File.Delete(pSet.AppSet.ConversionLogPath)
-                ElseIf hisLog And File.Exists(pSet.AppSet.ConversionLogPath) Then
+                ElseIf keepLog And File.Exists(pSet.AppSet.ConversionLogPath) Then
                     Dim savedLog As String = Application.StartupPath & "\" & System.IO.Path.GetFileNameWithoutExtension(finFile) & timeInfo & ".log"
                     If File.Exists(savedLog) Then
                         File.Delete(savedLog)
@@ -1101,7 +1101,7 @@ Partial Public Class PrimoPDF
                 End If
 
                 ' Replace true log value
-                pSet.AppSet.GenConversionLog = hisLog
+                pSet.AppSet.GenConversionLog = keepLog
 
                 Return errC
             End If
@@ -1119,9 +1119,9 @@ Partial Public Class PrimoPDF
 
             File.Move(pSet.AppSet.OutputFileName, finFile)
 
-            If Not hisLog And File.Exists(pSet.AppSet.ConversionLogPath) Then
+            If Not keepLog And File.Exists(pSet.AppSet.ConversionLogPath) Then
                 File.Delete(pSet.AppSet.ConversionLogPath)
-            ElseIf hisLog And File.Exists(pSet.AppSet.ConversionLogPath) Then
+            ElseIf keepLog And File.Exists(pSet.AppSet.ConversionLogPath) Then
                 Dim savedLog As String = Application.StartupPath & "\" & System.IO.Path.GetFileNameWithoutExtension(finFile) & timeInfo & ".log"
                 If File.Exists(savedLog) Then
                     File.Delete(savedLog)
@@ -1130,7 +1130,7 @@ Partial Public Class PrimoPDF
             End If
 
             pSet.AppSet.OutputFileName = finFile
-            pSet.AppSet.GenConversionLog = hisLog
+            pSet.AppSet.GenConversionLog = keepLog
 
             Return 0
         Catch ex As Exception
@@ -1143,7 +1143,7 @@ Partial Public Class PrimoPDF
     Private Shared Function RunGS(ByVal psFilePath As String, ByRef pSet As PrimoSet.PrimoSet) As Integer
 
         Try
-            Dim hisLog As Boolean = pSet.AppSet.GenConversionLog
+            Dim keepLog As Boolean = pSet.AppSet.GenConversionLog
             Dim finFile As String = pSet.AppSet.OutputFileName
             If pSet.AppSet.AppendFile AndAlso Not System.IO.File.Exists(finFile) Then
                 pSet.AppSet.AppendFile = False
@@ -1193,9 +1193,9 @@ Partial Public Class PrimoPDF
                     gs = Nothing
                 End If
 
-                If Not hisLog And File.Exists(pSet.AppSet.ConversionLogPath) Then
+                If Not keepLog And File.Exists(pSet.AppSet.ConversionLogPath) Then
                     File.Delete(pSet.AppSet.ConversionLogPath)
-                ElseIf hisLog And File.Exists(pSet.AppSet.ConversionLogPath) Then
+                ElseIf keepLog And File.Exists(pSet.AppSet.ConversionLogPath) Then
                     Dim savedLog As String = System.IO.Path.GetDirectoryName(finFile) & "\" & _
                                             System.IO.Path.GetFileNameWithoutExtension(finFile) & timeInfo & ".log"
                     If File.Exists(savedLog) Then
@@ -1204,7 +1204,7 @@ Partial Public Class PrimoPDF
                     File.Move(pSet.AppSet.ConversionLogPath, savedLog)
                 End If
 
-                pSet.AppSet.GenConversionLog = hisLog
+                pSet.AppSet.GenConversionLog = keepLog
                 Return errC
             End If
 
@@ -1219,9 +1219,9 @@ Partial Public Class PrimoPDF
             File.Move(pSet.AppSet.OutputFileName, finFile)
 
 
-            If Not hisLog And File.Exists(pSet.AppSet.ConversionLogPath) Then
+            If Not keepLog And File.Exists(pSet.AppSet.ConversionLogPath) Then
                 File.Delete(pSet.AppSet.ConversionLogPath)
-            ElseIf hisLog And File.Exists(pSet.AppSet.ConversionLogPath) Then
+            ElseIf keepLog And File.Exists(pSet.AppSet.ConversionLogPath) Then
                 Dim savedLog As String = System.IO.Path.GetDirectoryName(finFile) & "\" & _
                                          System.IO.Path.GetFileNameWithoutExtension(finFile) & timeInfo & ".log"
                 If File.Exists(savedLog) Then
@@ -1231,7 +1231,7 @@ Partial Public Class PrimoPDF
             End If
 
             pSet.AppSet.OutputFileName = finFile
-            pSet.AppSet.GenConversionLog = hisLog
+            pSet.AppSet.GenConversionLog = keepLog
 
             Return 0
 
@@ -1352,7 +1352,7 @@ Partial Public Class PrimoPDF
         Prepress_CheckedChanged()
     End Sub
 
-    Private Sub Custom_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Custom.Click
+    Private Sub Custom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Custom.Click
         Me.TopMost = False
 
         Dim frmCustomPrefs As CustomPrefs
@@ -1596,7 +1596,7 @@ Partial Public Class PrimoPDF
 
     End Function
 
-    Private Sub PrepPrimo_Broswer()
+    Private Sub PrepPrimo_Browser()
 
         ' Disable elements
         SettingsPanel.Enabled = False

@@ -57,41 +57,41 @@ Namespace Global.PrimoSet
         End Property
 
         Public Function RunFile(ByVal path As String) As Integer
-            Dim ex As Integer
+            Dim exitCode As Integer
             Dim p = Utf8(path.Replace("\"c, IO.Path.DirectorySeparatorChar))
-            Dim code = gsapi_run_file(instance, p, 0, ex)
+            Dim code = gsapi_run_file(instance, p, 0, exitCode)
             Marshal.FreeHGlobal(p)
             Return Check(code)
         End Function
 
         Public Function RunString(ByVal str As String) As Integer
-            Dim ex As Integer
+            Dim exitCode As Integer
             Dim p = Utf8(str)
-            Dim code = gsapi_run_string(instance, p, 0, ex)
+            Dim code = gsapi_run_string(instance, p, 0, exitCode)
             Marshal.FreeHGlobal(p)
             Return Check(code)
         End Function
 
         Public Function RunStringBegin() As Integer
-            Dim ex As Integer
-            Return Check(gsapi_run_string_begin(instance, 0, ex))
+            Dim exitCode As Integer
+            Return Check(gsapi_run_string_begin(instance, 0, exitCode))
         End Function
 
         ''' <summary>-106 means Ghostscript wants more input, which is no error here.</summary>
         Public Function RunStringContinue(ByVal str As String) As Integer
-            Dim ex As Integer
+            Dim exitCode As Integer
             Dim bytes = Encoding.UTF8.GetBytes(str)
             Dim p = Marshal.AllocHGlobal(bytes.Length + 1)
             Marshal.Copy(bytes, 0, p, bytes.Length)
-            Dim code = gsapi_run_string_continue(instance, p, CUInt(bytes.Length), 0, ex)
+            Dim code = gsapi_run_string_continue(instance, p, CUInt(bytes.Length), 0, exitCode)
             Marshal.FreeHGlobal(p)
             If code = -106 Then Return code
             Return Check(code)
         End Function
 
         Public Function RunStringEnd() As Integer
-            Dim ex As Integer
-            Return Check(gsapi_run_string_end(instance, 0, ex))
+            Dim exitCode As Integer
+            Return Check(gsapi_run_string_end(instance, 0, exitCode))
         End Function
 
         ''' <summary>Ends the instance (finishing its output) and writes the log with the command line.</summary>
