@@ -5,7 +5,7 @@ Imports PrimoSet
 Imports System.IO
 
 Public Class Program
-    Declare Auto Function RegisterApplicationRestart Lib "kernel32.dll" (ByVal pszCommandline_ As String, _
+    Declare Auto Function RegisterApplicationRestart Lib "kernel32.dll" (ByVal pszCommandline As String, _
                                                                         ByVal dwFlags As Integer) As UInt32
 
     <STAThread()> _
@@ -64,7 +64,7 @@ Public Class Program
                     ' appended, e.g. "C:\spool\job.ps" gives "C:\spool\job.ps_restart.PS".
                     startArg = IO.Path.Combine(IO.Path.GetDirectoryName(arg), Path.GetFileName(arg) & "_restart" & ext)
                     RegisterForRestartonVista(startArg, pSet)
-                    Dim shellName = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\\PrimoPDF", "PrimoShellSet.xml")
+                    Dim shellName = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\PrimoPDF", "PrimoShellSet.xml")
 
                     ' The shell settings file is used for one conversion and then deleted, so
                     ' later spool jobs go through the dialog.
