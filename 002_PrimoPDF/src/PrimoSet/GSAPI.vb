@@ -80,10 +80,8 @@ Namespace Global.PrimoSet
         ''' <summary>-106 means Ghostscript wants more input, which is no error here.</summary>
         Public Function RunStringContinue(ByVal str As String) As Integer
             Dim exitCode As Integer
-            Dim bytes = Encoding.UTF8.GetBytes(str)
-            Dim p = Marshal.AllocHGlobal(bytes.Length + 1)
-            Marshal.Copy(bytes, 0, p, bytes.Length)
-            Dim code = gsapi_run_string_continue(instance, p, CUInt(bytes.Length), 0, exitCode)
+            Dim p = Utf8(str)
+            Dim code = gsapi_run_string_continue(instance, p, CUInt(Encoding.UTF8.GetByteCount(str)), 0, exitCode)
             Marshal.FreeHGlobal(p)
             If code = -106 Then Return code
             Return Check(code)
